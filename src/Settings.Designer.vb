@@ -271,6 +271,18 @@ Namespace My
                 Me("liveAccessURL") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://tinyurl.com/api-create.php?url=")>  _
+        Public Property tinyurlURL() As String
+            Get
+                Return CType(Me("tinyurlURL"),String)
+            End Get
+            Set
+                Me("tinyurlURL") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
